@@ -1,5 +1,4 @@
 Imports System.IO
-Imports GWString.GWStr
 Imports System.Drawing.Printing
 Public Class Druck
 
@@ -33,11 +32,11 @@ Public Class Druck
 
             ' A Comment1 or Comment2 value from the settings file replaces the heading in KDat(0)
             ' or KDat(2), followed by ": ".
-            s2 = CopyFromDelim(FileLineStartsWith(pcp, "Comment1"), "=")
+            s2 = GWString.GWStr.CopyFromDelim(FileLineStartsWith(pcp, "Comment1"), "=")
             If s2 <> "" Then
                 KDat(0) = s2 & ": "
             End If
-            s2 = CopyFromDelim(FileLineStartsWith(pcp, "Comment2"), "=")
+            s2 = GWString.GWStr.CopyFromDelim(FileLineStartsWith(pcp, "Comment2"), "=")
             If s2 <> "" Then
                 KDat(2) = s2 & ": "
             End If

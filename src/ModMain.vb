@@ -2,7 +2,7 @@
 ''' Shared state for the whole tool: the tarif data being edited, the measurement globals and the
 ''' report data set.
 ''' </summary>
-Module ModMain
+Partial Module ModMain
     Public Const IDI_KDATA As String = "1"
     Public Const IDI_KWERTE_KURZ As String = "2"
     Public Const IDI_KWERTE_LANG As String = "3"
@@ -39,82 +39,28 @@ Module ModMain
     Public Const ENDL As String = vbCrLf
     Public Const FONT_MESSAGE As String = "MS Shell Dlg, 8"
 
-    Public InterpretData As New TInterpretData
-    Public Globals As New TGlobals
 
 
     Public InterpretDataOrig As New TInterpretData
     ''' <summary>
-    ''' Starts as Nothing. Struct2Dataset looks up its "Tarif" table here, and the shown code always
-    ''' runs DataSetCreate first.
+    ''' Starts as Nothing. DataSetCreate and Struct2Dataset work on dsDaten.
     ''' </summary>
     Public DataSet As DataSet
 
+    Partial Public Class TInterpretData
+        ''' <summary>
+        ''' Start values of the tarif inputs: all seven days of every tarif are in use. With the
+        ''' times at NullUhr and the dates from SetDateInit this is the whole measurement.
+        ''' </summary>
+        Private Sub Init()
+            Dim lauf, tag As Integer
 
-    ''' <summary>
-    ''' Column names here are the keys Struct2Dataset writes, so a rename has to be made in both
-    ''' places.
-    ''' </summary>
-    Public Sub DataSetCreate()
-        Dim tbNew As DataTable = GWSQL.AddDataTable("Tarif")
-
-        GWSQL.AddColumn(tbNew, "Von", System.Type.GetType("System.DateTime"))
-        GWSQL.AddColumn(tbNew, "Bis", System.Type.GetType("System.DateTime"))
-        ' The seven weekday columns run Montag to Sonntag and take UseDay(0) to UseDay(6) in that
-        ' order.
-        GWSQL.AddColumn(tbNew, "Montag", System.Type.GetType("System.Boolean"))
-        GWSQL.AddColumn(tbNew, "Dienstag", System.Type.GetType("System.Boolean"))
-        GWSQL.AddColumn(tbNew, "Mittwoch", System.Type.GetType("System.Boolean"))
-        GWSQL.AddColumn(tbNew, "Donnerstag", System.Type.GetType("System.Boolean"))
-        GWSQL.AddColumn(tbNew, "Freitag", System.Type.GetType("System.Boolean"))
-        GWSQL.AddColumn(tbNew, "Samstag", System.Type.GetType("System.Boolean"))
-        GWSQL.AddColumn(tbNew, "Sonntag", System.Type.GetType("System.Boolean"))
-        GWSQL.AddColumn(tbNew, "TimeFrom", System.Type.GetType("System.TimeSpan"))
-        GWSQL.AddColumn(tbNew, "TimeTo", System.Type.GetType("System.TimeSpan"))
-        GWSQL.AddColumn(tbNew, "cosZiel", System.Type.GetType("System.Double"))
-        GWSQL.AddColumn(tbNew, "cumWirk", System.Type.GetType("System.Double"))
-        GWSQL.AddColumn(tbNew, "cumBlind", System.Type.GetType("System.Double"))
-        GWSQL.AddColumn(tbNew, "cosCalc", System.Type.GetType("System.Double"))
-        GWSQL.AddColumn(tbNew, "maxPCum", System.Type.GetType("System.Double"))
-        GWSQL.AddColumn(tbNew, "QErf", System.Type.GetType("System.Double"))
-
-
-    End Sub
-
-    ''' <summary>
-    ''' Each call appends rows and keeps the existing ones, so a second call adds a second set of
-    ''' rows.
-    ''' </summary>
-    Public Sub Struct2Dataset(ByVal FromFile As Boolean)
-        Dim tbTarif As DataTable = GWSQL.GetTable(ModMain.DataSet, "Tarif")
-        Dim rowTag As DataRow
-        Dim I As Short
-
-        ' Tarifs are numbered from 1, so tarif(0) is never copied into the table.
-        For I = 1 To TARIFZAHL
-            rowTag = tbTarif.NewRow()
-            With InterpretData.tarif(I)
-                rowTag("Von") = .DateFrom
-                rowTag("Bis") = .DateTo
-                rowTag("Montag") = .UseDay(0)
-                rowTag("Dienstag") = .UseDay(1)
-                rowTag("Mittwoch") = .UseDay(2)
-                rowTag("Donnerstag") = .UseDay(3)
-                rowTag("Freitag") = .UseDay(4)
-                rowTag("Samstag") = .UseDay(5)
-                rowTag("Sonntag") = .UseDay(6)
-                rowTag("TimeFrom") = .TimeFrom
-                rowTag("TimeTo") = .TimeTo
-                rowTag("cosZiel") = .CosZiel
-                rowTag("cumWirk") = .CumWirk
-                rowTag("cumBlind") = .CumBlind
-                rowTag("cosCalc") = .CosCalc
-                rowTag("maxPCum") = .MaxPCum
-                rowTag("QErf") = .QErf
-
-            End With
-            tbTarif.Rows.Add(rowTag)
-        Next
-    End Sub
+            For lauf = 0 To 4
+                For tag = 0 To 6
+                    tarif(lauf).UseDay(tag) = True
+                Next
+            Next
+        End Sub
+    End Class
 
 End Module

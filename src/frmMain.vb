@@ -185,7 +185,7 @@ L0:
         ' "C:\m\x\".
         Globals.MessungPath = Replace(Globals.MessungPath, "/", "\")
 
-        If Right(Globals.MessungPath, 1) <> "\" Then
+        If Strings.Right(Globals.MessungPath, 1) <> "\" Then
             Globals.MessungPath = Globals.MessungPath & "\"
         End If
 
@@ -484,7 +484,7 @@ L0:
     End Sub
 
     Private Sub butZusatz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butZusatz.Click
-        frmZusatz.Show()
+        frmAuslegGrafik.Show()
     End Sub
     Private Sub picNote1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picNote1.Click
     End Sub

@@ -1,4 +1,3 @@
-Imports GWString.GWStr
 
 Module modGWToolsSystem
     Public Const REG_GWTOOLS As String = "GWTools"
@@ -183,7 +182,7 @@ Module modGWToolsSystem
                 ' to create it.
                 If CreateNew Then dlg.CheckFileExists = False
                 If RegProject = "" Then
-                    dlg.InitialDirectory = DirAppDir()
+                    dlg.InitialDirectory = GWString.GWStr.DirAppDir()
                 Else
                     ' A project string containing a backslash is treated as a registry path under
                     ' the GWRegistry root. Otherwise the VB GetSetting store is used.
@@ -196,7 +195,7 @@ Module modGWToolsSystem
                 dlg.filter = FileFilter
                 ' Left keeps at most three characters, so an extension such as "xlsx" becomes
                 ' "xls".
-                If Len(FileFilter) > 0 Then dlg.DefaultExt = Left(CopyFromDelim(FileFilter, "*."), 3)
+                If Len(FileFilter) > 0 Then dlg.DefaultExt = Left(GWString.GWStr.CopyFromDelim(FileFilter, "*."), 3)
                 If Titel = "" Then
                     dlg.Title = IIf(ShowOpen, "Datei öffnen", "Datei speichern")
                 Else
@@ -210,7 +209,7 @@ Module modGWToolsSystem
                     If RegProject <> "" Then
                         ' Stores the folder of the chosen file so that the next dialog opens
                         ' there.
-                        Dim Pfad As String = DirExtractPath(dlg.FileName)
+                        Dim Pfad As String = GWString.GWStr.DirExtractPath(dlg.FileName)
                         If RegIsAllg(RegProject) Then
                             Reg.WriteCU(RegProject & RegKey, RegSubKey, Pfad)
                         End If

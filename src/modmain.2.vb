@@ -5,7 +5,7 @@ Imports System.IO
 Imports System.Globalization
 
 
-Module ModMain
+Partial Module ModMain
     Public Const DEVELOP As Boolean = False
 
     Public TestStr As String
