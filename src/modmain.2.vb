@@ -894,7 +894,7 @@ Ende2:
                 sInhalt &= tarif(loop1).Phi1.ToString(cult) & vbNewLine
             Next
 
-            My.Computer.FileSystem.WriteAllText(Globals.MessungPath & KBR_FILE, sInhalt, False)
+            My.Computer.FileSystem.WriteAllText(fn, sInhalt, False)
             Return True
         End Function
         Public Function ReadFile(ByVal fn As String) As Boolean
@@ -905,7 +905,7 @@ Ende2:
             Dim sContent As String
 
             Try
-                sContent = My.Computer.FileSystem.ReadAllText(Globals.MessungPath & KBR_FILE)
+                sContent = My.Computer.FileSystem.ReadAllText(fn)
             Catch ex As Exception
                 Return False
             End Try
