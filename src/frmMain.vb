@@ -295,6 +295,19 @@ L0:
     Private Sub MP_Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MP_Open.Click
         Dim FN As String = ""
 
+        If OpenDlg(FN, "Messung öffnen", "15-min-Leistungswerte (CycP.pqf)|CycP.pqf", "", "", "") Then
+            OpenMessung(FN)
+        End If
+    End Sub
+    ''' <summary>
+    ''' The folder of FN becomes the open measurement and is loaded as at start, with the tarif
+    ''' inputs and the data set made anew.
+    ''' </summary>
+    Friend Sub OpenMessung(ByVal FN As String)
+        Reg.WriteCU("Loaded", "Path", My.Computer.FileSystem.GetParentPath(FN))
+        InterpretData = New TInterpretData
+        dsDaten = New DataSet
+        frmMain_Load(Me, EventArgs.Empty)
     End Sub
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         Me.Close()
