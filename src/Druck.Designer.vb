@@ -106,9 +106,8 @@ Partial Class Druck
         Me.panInfo1.Controls.Add(Me.Label1)
         Me.panInfo1.Location = New System.Drawing.Point(12, 510)
         Me.panInfo1.Name = "panInfo1"
-        Me.panInfo1.Size = New System.Drawing.Size(664, 27)
+        Me.panInfo1.Size = New System.Drawing.Size(664, 55)
         Me.panInfo1.TabIndex = 0
-        Me.panInfo1.Visible = False
         '
         'Label2
         '

@@ -95,6 +95,9 @@ Public Class Druck
         ' field shows the caret.
         Me.edtLeer.Focus()
         Me.Refresh()
+        ' Under X11 the window is mapped and painted through the message queue: let it paint
+        ' before CaptureScreen copies the screen.
+        Application.DoEvents()
 
     End Sub
 
