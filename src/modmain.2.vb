@@ -380,6 +380,10 @@ Partial Module ModMain
                                 IsInAbschnitt = True
                                 pEnd = MessPunkt.P_Arb
                                 qEnd = MessPunkt.Q_Arb
+                                ' Its first record is also its last so far: a section of one
+                                ' record adds nothing, not the last counter of the section before.
+                                pAnf = pEnd
+                                qAnf = qEnd
                             End If
                         Else
                             ' The first record outside the window closes the section. Its own

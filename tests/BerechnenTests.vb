@@ -63,10 +63,13 @@ Public Class BerechnenTests
     <InlineData("0111110", "08:00", "18:00", 200, 50000)>
     <InlineData("1111111", "22:00", "06:00", 223, 80000)>
     <InlineData("1000000", "00:00", "00:00", 96, 90000)>
+    <InlineData("0111110", "00:00", "00:00", 479, 80000)>
     Public Sub Tagesfenster_ZaehltNurDieAbschnitteImFenster(ByVal tage As String, ByVal von As String, ByVal bis As String, ByVal wirk As Double, ByVal spitze As Double)
         ' 08-18 on working days: 5 x 40. 22-06 across midnight: Mo 00:15-06:00 23, six nights of 32,
         ' So 22:00 to the last record Mo 00:00 8. Sunday alone: So 00:00 to Mo 00:00, the record at
-        ' Mo 00:00 counts for Sunday by the midnight rule, 96.
+        ' Mo 00:00 counts for Sunday by the midnight rule, 96. Working days whole: Mo 00:15 to
+        ' Sa 00:00 (k = 480) 479; the last record Mo 09.03. 00:00 is a section of one record
+        ' and adds nothing.
         NeueMessung(Woche())
         Tarif(tage, von, bis)
         InterpretData.CalculateAll3()
