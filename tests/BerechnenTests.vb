@@ -6,12 +6,22 @@ Public Class BerechnenTests
     Inherits FensterTest
 
     <Fact>
-    Public Sub Werktage08Bis18_Berechnen_ZeigtErgebnis()
+    Public Sub WochenendeUndWerktage_SetzenDieTageSonntagZuerst()
         Dim f As frmMain = Starte(NeueMessung(Woche()))
 
         f.butWE.PerformClick()
         Assert.True(f.chkTag1.Checked And f.chkTag7.Checked)
         Assert.False(f.chkTag2.Checked Or f.chkTag3.Checked Or f.chkTag4.Checked Or f.chkTag5.Checked Or f.chkTag6.Checked)
+        f.butWerktag.PerformClick()
+        f.butCalc.PerformClick()
+
+        Assert.Equal({False, True, True, True, True, True, False}, InterpretData.tarif(1).UseDay.Take(7).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub Werktage08Bis18_Berechnen_ZeigtErgebnis()
+        Dim f As frmMain = Starte(NeueMessung(Woche()))
+
         f.butWerktag.PerformClick()
         f.TimeFrom.Value = New Date(2000, 1, 1, 8, 0, 0)
         f.TimeTo.Value = New Date(2000, 1, 1, 18, 0, 0)
@@ -19,7 +29,6 @@ Public Class BerechnenTests
         f.butCalc.PerformClick()
 
         ' Mo to Fr, each 08:00 to 18:00: 5 x 40 quarter hours. Peak Mo 12:00.
-        Assert.Equal({False, True, True, True, True, True, False}, InterpretData.tarif(1).UseDay.Take(7).ToArray)
         Assert.Equal("200", f.txtCumWirk.Text)
         Assert.Equal("100", f.txtCumBlind.Text)
         Assert.Equal("0,89", f.txtCosCalc.Text)

@@ -13,12 +13,11 @@ Friend Module Hilfe
     ''' </summary>
     Function Woche() As List(Of Messgeraet.TMesswert)
         Dim werte As New List(Of Messgeraet.TMesswert)
+        Dim spitzen As New Dictionary(Of Date, Single) From {
+            {New Date(2026, 3, 2, 3, 0, 0), 80000}, {New Date(2026, 3, 2, 12, 0, 0), 50000}, {New Date(2026, 3, 8, 12, 0, 0), 90000}}
         For k As Integer = 1 To 672
-            werte.Add(Wert(New Date(2026, 3, 2).AddMinutes(15 * k), 10000, 1000 * k, 500 * k))
-        Next
-        For Each spitze In {New Date(2026, 3, 2, 3, 0, 0), New Date(2026, 3, 2, 12, 0, 0), New Date(2026, 3, 8, 12, 0, 0)}
-            Dim k As Integer = CInt((spitze - New Date(2026, 3, 2)).TotalMinutes / 15)
-            werte(k - 1) = Wert(spitze, If(spitze.Hour = 3, 80000, If(spitze.Day = 2, 50000, 90000)), 1000 * k, 500 * k)
+            Dim zeit As Date = New Date(2026, 3, 2).AddMinutes(15 * k)
+            werte.Add(Wert(zeit, If(spitzen.ContainsKey(zeit), spitzen(zeit), 10000), 1000 * k, 500 * k))
         Next
         Return werte
     End Function
