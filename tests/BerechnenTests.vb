@@ -44,7 +44,7 @@ Public Class BerechnenTests
     End Sub
 
     <Fact>
-    Public Sub DatumAusserhalbDerMessungOderEndeVorStart_WirdErkannt()
+    Public Sub DatumAusserhalbDerMessung_WirdErkannt()
         Dim start As New Date(2026, 3, 2, 0, 15, 0), ende As New Date(2026, 3, 9)
         ' Only the day counts, not the time of the measurement start.
         Assert.True(DateFitsInterval(New Date(2026, 3, 2), start, ende))
