@@ -39,7 +39,7 @@ Friend Module Hilfe
         Dim ordner As String = Path.Combine(Path.GetTempPath(), "KompAnlageTest-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(ordner)
         Messgeraet.WriteCycP(Path.Combine(ordner, MIN15_FILE), werte)
-        TICKDIFF = New Date(1990, 1, 1, 2, 0, 0).Ticks
+        TICKDIFF = Messgeraet.ZeitBasis.Ticks
         Globals.MessungPath = ordner & Path.DirectorySeparatorChar
         InterpretData = New TInterpretData
         InterpretData.GetZeitraum(Globals.MessungPath & MIN15_FILE, Globals.MessStart, Globals.MessEnde)
