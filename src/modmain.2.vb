@@ -509,8 +509,10 @@ Ende2:
                 zeitpunkt = MessPunkt.ZeitPunkt.TimeOfDay
                 datum = MessPunkt.ZeitPunkt.Date
 
-                If ((datum >= tarif(1).DateFrom) And (datum <= tarif(1).DateTo)) Then
-                    If CheckIsBereich(zeitpunkt, datum) Then
+                ' A section still open at the end of DateTo is closed by the first record after it,
+                ' as by a record outside the window.
+                If ((datum >= tarif(1).DateFrom) And (datum <= tarif(1).DateTo)) Or IsInAbschnitt Then
+                    If (datum <= tarif(1).DateTo) And CheckIsBereich(zeitpunkt, datum) Then
                         With tarif(1)
                             SetMaxIfBigger(.MaxPCum, MessPunkt.PMax)
                         End With
@@ -627,6 +629,10 @@ Ende2:
                 datum = MessPunkt.ZeitPunkt.Date
 
                 If ((datum >= tarif(1).DateFrom) And (datum <= tarif(1).DateTo)) Then
+                    ' The counters of the last record up to DateTo close a section still open at
+                    ' the end, not those of the last record in the file.
+                    ps = MessPunkt.P_Arb
+                    qs = MessPunkt.Q_Arb
                     If CheckIsBereich2(zeitpunkt, datum, IstErster, IstLetzter) Then
                         WasLastInTarif = True
 
@@ -665,8 +671,8 @@ Ende2:
             ' And binds tighter than Or. Either the last classified record had both flags set or
             ' the last in-range record was inside the window.
             If IstErster And IstLetzter Or WasLastInTarif Then
-                pInAbschnitt += (MessPunkt.P_Arb - pEnd)
-                qInAbschnitt += (MessPunkt.Q_Arb - qEnd)
+                pInAbschnitt += (ps - pEnd)
+                qInAbschnitt += (qs - qEnd)
             End If
             InterpretData.tarif(1).CumWirk = pInAbschnitt
             InterpretData.tarif(1).CumBlind = qInAbschnitt
@@ -935,6 +941,7 @@ Ende2:
                 tarif(drcount).CosCalc = CType(Val(theFields(rec1 + 10)), Double)
                 tarif(drcount).Phi1 = CType(Val(theFields(rec1 + 11)), Double)
             Next
+            Return True
         End Function
 
     End Class
@@ -969,8 +976,9 @@ Ende2:
             If File.Exists(fn) Then
                 FileName = fn
                 Try
-                    br = New BinaryReader(File.Open(FileName, FileMode.Open), encoding)
-                    ' An empty file returns False without reading a header.
+                    br = New BinaryReader(File.Open(FileName, FileMode.Open, FileAccess.Read), encoding)
+                    ' An empty file returns False without reading a header. On False the file is
+                    ' closed again.
                     If br.PeekChar <> -1 Then
                         'der erste Datensatz hat länge 0 --> No Data
                         SkipHeader(br)
@@ -978,10 +986,12 @@ Ende2:
                         ' Other types return False after the message.
                         If FileType <> 2 Then
                             MsgBox(MSG_OLDFILE)
+                            Close()
                             Return False
                         End If
                         Return True
                     End If
+                    Close()
                 Catch ex As EndOfStreamException
                     Console.WriteLine("{0} caught and ignored. Using default values.", ex.GetType().Name)
                     Close()
@@ -1008,6 +1018,7 @@ Ende2:
                     End If
                     ende = zp.ZeitPunkt
                 End While
+                rueck = Not first
                 Close()
             End If
             Return rueck
@@ -1131,8 +1142,8 @@ L5:
 
     Private Function R_FLOAT32_BE(ByVal reader As BinaryReader) As Single
         Dim reversed() As Byte = New Byte(4) {}
-        reversed(4) = reader.ReadByte
         reversed(3) = reader.ReadByte
+        reversed(2) = reader.ReadByte
         reversed(1) = reader.ReadByte
         reversed(0) = reader.ReadByte
         Return BitConverter.ToSingle(reversed, 0)
@@ -1140,8 +1151,8 @@ L5:
 
     Private Function R_UINT32_BE(ByVal reader As BinaryReader) As UInt32
         Dim reversed() As Byte = New Byte(4) {}
-        reversed(4) = reader.ReadByte
         reversed(3) = reader.ReadByte
+        reversed(2) = reader.ReadByte
         reversed(1) = reader.ReadByte
         reversed(0) = reader.ReadByte
         Return BitConverter.ToUInt32(reversed, 0)

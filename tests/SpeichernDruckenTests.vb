@@ -26,6 +26,8 @@ Public Class SpeichernDruckenTests
         Assert.Equal("80", f.txtCumBlind.Text)
         Assert.Equal("10", f.txtMaxPCum.Text)
         Assert.Equal("2", f.txtQErf.Text)
+        ' ReadFile, which the start calls, reports that it has read the file.
+        Assert.True(InterpretData.ReadFile(Path.Combine(ordner, "OBVEZA-AL.dat")))
     End Sub
 
     <Fact>
