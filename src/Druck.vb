@@ -40,6 +40,7 @@ Public Class Druck
             If s2 <> "" Then
                 KDat(2) = s2 & ": "
             End If
+            pcp.Close()
         End If
         For I = 0 To Anz - 1
             If Var1(I) <> "" Then
@@ -123,7 +124,11 @@ Public Class Druck
         Top = 0
         Left = 0
         Show()
-        Dim DRes As DialogResult
+        ' As in DoDialogModeless: let the form paint, then copy it from the screen into
+        ' memoryImage.
+        Application.DoEvents()
+        CaptureScreen_alt()
+        Dim DRes As DialogResult = DialogResult.OK
         If DRes = DialogResult.OK Then
             DruckImage = memoryImage
         End If
