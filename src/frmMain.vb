@@ -286,10 +286,11 @@ L0:
     End Sub
     Private Sub butSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSave.Click
         If MsgBox("Speichern?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            ' The file is written whatever Data2Struct returns. After a failed date check, the
-            ' stored tarif keeps its earlier values.
-            Data2Struct(CurrIndex)
-            InterpretData.Write2File(Globals.MessungPath & "OBVEZA-AL.dat")
+            ' After a failed date check nothing is written: the message has been shown and the
+            ' saved file stays as it was.
+            If Data2Struct(CurrIndex) Then
+                InterpretData.Write2File(Globals.MessungPath & "OBVEZA-AL.dat")
+            End If
         End If
     End Sub
     Private Sub MP_Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MP_Open.Click
@@ -342,6 +343,7 @@ L0:
             Druck.Left = 0
             Druck.Top = 0
             Druck.DoDialogModeless()
+            If DruckBmp IsNot Nothing Then DruckBmp.Dispose()
             DruckBmp = Druck.CaptureScreen
             Druck.Close()
 
