@@ -89,6 +89,7 @@ Module modGWToolsSystem
                 End If
             End If
             RegKey.SetValue(KeyName, newvalue)
+            RegKey.Close()
         End Sub
         Private Function ReadKey(HKLM As Boolean, FullPath As String, KeyName As String, DefaultVal As String) As String
             If HKLM Then
@@ -102,7 +103,8 @@ Module modGWToolsSystem
             If IsNothing(RegKey) Then
                 Return DefaultVal
             Else
-                Return RegKey.GetValue(KeyName, DefaultVal).ToString()
+                ReadKey = RegKey.GetValue(KeyName, DefaultVal).ToString()
+                RegKey.Close()
             End If
         End Function
 
@@ -175,9 +177,9 @@ Module modGWToolsSystem
         End Function
 
         Public Function OpenSaveDialogIntern(ByRef FileName As String, ShowOpen As Boolean, CreateNew As Boolean, Optional ShowFilename As Boolean = False) As Boolean
-            ' IIf returns Object, so the members used on dlg are resolved late, at run time.
-            Dim dlg = IIf(ShowOpen, New OpenFileDialog, New SaveFileDialog)
-            With New OpenFileDialog
+            ' Only the dialog that is shown is made, and it is disposed at the end.
+            Dim dlg As FileDialog = If(ShowOpen, New OpenFileDialog, CType(New SaveFileDialog, FileDialog))
+            Using dlg
                 ' Lets a name of a file that does not exist yet come back, so OpenCreate can offer
                 ' to create it.
                 If CreateNew Then dlg.CheckFileExists = False
@@ -212,10 +214,12 @@ Module modGWToolsSystem
                         Dim Pfad As String = GWString.GWStr.DirExtractPath(dlg.FileName)
                         If RegIsAllg(RegProject) Then
                             Reg.WriteCU(RegProject & RegKey, RegSubKey, Pfad)
+                        Else
+                            SaveSetting(RegProject, RegKey, RegSubKey, Pfad)
                         End If
                     End If
                 End If
-            End With
+            End Using
         End Function
     End Class
     Function RegIsAllg(RegProject As String) As Boolean
