@@ -85,6 +85,7 @@ Module modGWToolsDiv
                 End If
             Loop
             reader.Close()
+            Return True
         End Function
 
 
@@ -103,6 +104,7 @@ Module modGWToolsDiv
                 End If
             Loop
             reader.Close()
+            Return True
         End Function
 
 
@@ -249,8 +251,8 @@ Module modGWToolsDiv
                             str.Close()
                             Return
                         End If
-                        ' Dictionary.Add throws on a key that repeats within the same group.
-                        Speicher.Add(FormatKey(akuell, GWString.GWStr.Copy2Delim(akzeile, "=")), GWString.GWStr.CopyFromDelim(akzeile, "="))
+                        ' A key that repeats within the same group takes its last value.
+                        Speicher(FormatKey(akuell, GWString.GWStr.Copy2Delim(akzeile, "="))) = GWString.GWStr.CopyFromDelim(akzeile, "=")
                     End If
                 End If
             End While
@@ -355,19 +357,20 @@ Module modGWToolsDiv
             ' The name is built from the current timestamp, NameCore and Extension. The writer
             ' appends, so two logs opened in the same second with the same NameCore share one
             ' file.
-            FileName = Path & Format(Now, "yyyy-MM-dd--hh-mm-ss") & "-" & NameCore & Extension
+            FileName = Path & Format(Now, "yyyy-MM-dd--HH-mm-ss") & "-" & NameCore & Extension
             Writer = New System.IO.StreamWriter(FileName, True)
+            Return True
         End Function
 
         Sub WriteLine(ByVal Zeile As String)
             ' When inactive, lines are dropped but the file stays open.
             If Not active Then Return
-            Writer.WriteLine("[" & Format(Now, "yyyy-MM-dd  hh:mm:ss") & "]  " & Zeile)
+            Writer.WriteLine("[" & Format(Now, "yyyy-MM-dd  HH:mm:ss") & "]  " & Zeile)
         End Sub
 
         Sub Write(ByVal ParamArray x() As String)
             If Not active Then Return
-            Writer.Write("[" & Format(Now, "yyyy-MM-dd  hh:mm:ss") & "]  ")
+            Writer.Write("[" & Format(Now, "yyyy-MM-dd  HH:mm:ss") & "]  ")
             For i As Integer = 0 To x.Length - 1
                 ' Columns beyond the configured entries are written unformatted after a single
                 ' space. FormatString must be set before the first Write, because Formats is read
@@ -542,7 +545,7 @@ Module modGWToolsDiv
 
         Sub WriteF(ByVal Zeile As String, ByVal Fnt As System.Drawing.Font, ByVal x As Single, ByVal y As Single)
             gr.DrawString(Zeile, Fnt, System.Drawing.Brushes.Black, x + RandX, y)
-            CurrentX = x + gr.MeasureString(Zeile, StdFont).Width
+            CurrentX = x + gr.MeasureString(Zeile, Fnt).Width
         End Sub
 
         Sub Write(ByVal Zeile As String, ByVal x As Single, ByVal y As Single)
@@ -585,7 +588,7 @@ Module modGWToolsDiv
         Dim x As System.Windows.Forms.FileDialog
         Dim evtlPath As String
 
-        x = CType(IIf(OpenDlg, New System.Windows.Forms.OpenFileDialog(), New System.Windows.Forms.SaveFileDialog()), System.Windows.Forms.FileDialog)
+        x = If(OpenDlg, New System.Windows.Forms.OpenFileDialog(), CType(New System.Windows.Forms.SaveFileDialog(), System.Windows.Forms.FileDialog))
 
         With CType(x, System.Windows.Forms.OpenFileDialog)
 
@@ -615,17 +618,14 @@ Module modGWToolsDiv
 
             ' The folder is stored only when RegProject is non-empty.
             If Not (RegProject = "") Then
-                If x.InitialDirectory = "" Then
-                    evtlPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-                Else
-                    evtlPath = GWString.GWStr.DirExtractPath(x.FileName)
-                End If
+                evtlPath = GWString.GWStr.DirExtractPath(x.FileName)
                 Reg.WriteCU("", RegSubKey, evtlPath)
             End If
 
         Else
             OpenSaveDlgIntern = False
         End If
+        x.Dispose()
     End Function
 
     ''' <summary>
@@ -803,7 +803,7 @@ L0:
             Case 2
                 If jahr Mod 4 = 0 Then
                     If jahr Mod 100 = 0 Then
-                        If jahr Mod 1000 = 0 Then
+                        If jahr Mod 400 = 0 Then
                             DateMonatsTage = 29
                         Else
                             DateMonatsTage = 28
