@@ -87,8 +87,8 @@ Public Class TGWString
         Dim ix As Long
 
 		ix = quelle.LastIndexOf(muster)
-		' When muster is absent, ix is -1 and Substring(0) returns the whole text.
-		If ix = 0 Then
+		' When muster is absent, the whole text is returned.
+		If ix = -1 Then
 			Return quelle
 		End If
         Return quelle.Substring(ix + 1)
@@ -135,8 +135,9 @@ Public Class TGWString
 		End Select
 
         If rein.StartsWith(OpenBrace) Then
-            If rein.EndsWith(CloseBrace) Then
-                ' "(a)" becomes "a", but only when both braces are present.
+            If rein.EndsWith(CloseBrace) And rein.Length > 1 Then
+                ' "(a)" becomes "a", but only when both braces are present. A lone "'" is one
+                ' brace, not two, and stays.
                 Return rein.Substring(OpenBrace.Length, rein.Length - 2 * OpenBrace.Length)
             End If
         End If
@@ -264,8 +265,8 @@ L0:
     End Function
 
     Public Function DirAppDir() As String
-        ' CodeBase is a URI string, not a plain file system path.
-        DirAppDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+        ' Location is the file system path of the program, unlike CodeBase, which is a URI.
+        DirAppDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
     End Function
 
     Public Function DirCheck(ByVal Path As String) As String
