@@ -11,7 +11,7 @@ Public Class frmMain
 
     Public Sub RefreshDlg(ByVal Index As Integer)
         Dim I As Integer
-        Dim chkTag As New CheckBox
+        Dim chkTag As CheckBox
 
         '========= Checkboxes für Tage
         With InterpretData
@@ -19,7 +19,7 @@ Public Class frmMain
                 ' The check boxes are found by name inside panTage, so renaming one or moving it
                 ' out of the panel gives Nothing and a NullReferenceException on the next line.
                 chkTag = CType(Me.Controls(panTage.Name).Controls("chkTag" & I), CheckBox)
-                chkTag.Checked = IIf(.tarif(Index).UseDay(I - 1), 1, 0)
+                chkTag.Checked = .tarif(Index).UseDay(I - 1)
             Next
 
 
@@ -157,14 +157,9 @@ L0:
     ''' process at once, without closing forms.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim dummyDate As Date
-        Dim ex As Exception
-        Dim ex2 As Exception
-
         ' TICKDIFF is set to the tick count of this fixed date before any picker or file helper
         ' runs.
-        dummyDate = New Date(1990, 1, 1, 2, 0, 0)
-        TICKDIFF = dummyDate.Ticks
+        TICKDIFF = New Date(1990, 1, 1, 2, 0, 0).Ticks
 
         DateInitTimePicker(TimeTo)
         DateInitTimePicker(TimeFrom)
@@ -173,12 +168,12 @@ L0:
         DateFrom.CustomFormat = "dd-MM-yyyy"
         DateTo.CustomFormat = "dd-MM-yyyy"
 
-        Init("Software\a.fendevex\PQBox100")
+        Init(REG_BASE)
 
         Globals.MessungPath = Reg.ReadCU("Loaded", "Path", "")
 
         If Globals.MessungPath = "" Then
-            MsgBox("Es ist keine Messung geöffnet. Bitte öffnen Sie eine Messung und starten dann die Auslegungsdaten neu.")
+            MsgBox(MSG_NOTHINGOPEN)
             End
         End If
         ' The path is normalised so file names can be appended directly, e.g. "C:/m/x" becomes
@@ -190,12 +185,12 @@ L0:
         End If
 
         '-------------- Zeitraum_Gesamt------------
-        If My.Computer.FileSystem.FileExists(Globals.MessungPath & "CycP.pqf") Then
+        If My.Computer.FileSystem.FileExists(Globals.MessungPath & MIN15_FILE) Then
             ' MessStart and MessEnde are passed here. Data2Struct later checks the picked dates
             ' against them.
-            InterpretData.GetZeitraum(Globals.MessungPath & "CycP.pqf", Globals.MessStart, Globals.MessEnde)
+            InterpretData.GetZeitraum(Globals.MessungPath & MIN15_FILE, Globals.MessStart, Globals.MessEnde)
         Else
-            MsgBox("In der aktuellen Messung fehlt die Datei CycP.pqf. Diese Datei ist für die Berechnung unerlässlich.")
+            MsgBox(MSG_NOCYCP)
             End
         End If
 
@@ -219,14 +214,14 @@ L0:
         ' empty.
         Try
             Globals.Comments = My.Computer.FileSystem.ReadAllText(Globals.MessungPath & "comments.pqf")
-        Catch ex
+        Catch
             'No comments
         End Try
 
         Globals.KundenDaten = ""
         Try
             Globals.KundenDaten = My.Computer.FileSystem.ReadAllText(Globals.MessungPath & "header.pqf")
-        Catch ex2
+        Catch
             'No customer data
         End Try
 
