@@ -352,11 +352,11 @@ Partial Module ModMain
                     With tarif(1)
                         SetMaxIfBigger(.MaxPCum, MessPunkt.PMax)
                     End With
-                    pAnf = MessPunkt.P_Arb
-                    qAnf = MessPunkt.Q_Arb
+                    pEnd = MessPunkt.P_Arb
+                    qEnd = MessPunkt.Q_Arb
                 Loop
-                InterpretData.tarif(1).CumWirk = pAnf
-                InterpretData.tarif(1).CumBlind = qAnf
+                InterpretData.tarif(1).CumWirk = pEnd
+                InterpretData.tarif(1).CumBlind = qEnd
             Else
                 While Box100File.GetRecordStructPX2(MessPunkt)
                     zeitpunkt = MessPunkt.ZeitPunkt.TimeOfDay
@@ -368,22 +368,22 @@ Partial Module ModMain
                                 SetMaxIfBigger(.MaxPCum, MessPunkt.PMax)
                             End With
                             ' P_Arb and Q_Arb are treated as running counters. A section's energy
-                            ' is the counter at its last in-window record (pAnf) minus the counter
-                            ' at its first in-window record (pEnd). Example: counters 100, 110,
+                            ' is the counter at its last in-window record (pEnd) minus the counter
+                            ' at its first in-window record (pAnf). Example: counters 100, 110,
                             ' 120 inside the window add 20.
                             If IsInAbschnitt Then
                                 'Intervall weiterlaufen lassen
-                                pAnf = MessPunkt.P_Arb
-                                qAnf = MessPunkt.Q_Arb
+                                pEnd = MessPunkt.P_Arb
+                                qEnd = MessPunkt.Q_Arb
                             Else
                                 'Intervall beginnt
                                 IsInAbschnitt = True
-                                pEnd = MessPunkt.P_Arb
-                                qEnd = MessPunkt.Q_Arb
+                                pAnf = MessPunkt.P_Arb
+                                qAnf = MessPunkt.Q_Arb
                                 ' Its first record is also its last so far: a section of one
                                 ' record adds nothing, not the last counter of the section before.
-                                pAnf = pEnd
-                                qAnf = qEnd
+                                pEnd = pAnf
+                                qEnd = qAnf
                             End If
                         Else
                             ' The first record outside the window closes the section. Its own
@@ -392,11 +392,11 @@ Partial Module ModMain
                             If IsInAbschnitt Then
                                 'Intervall beendet
                                 IsInAbschnitt = False
-                                pInAbschnitt += (pAnf - pEnd)
-                                qInAbschnitt += (qAnf - qEnd)
+                                pInAbschnitt += (pEnd - pAnf)
+                                qInAbschnitt += (qEnd - qAnf)
                                 'Marker löschen
-                                pEnd = -1
-                                qEnd = -1
+                                pAnf = -1
+                                qAnf = -1
                             End If
                         End If
                     End If
@@ -404,8 +404,8 @@ Partial Module ModMain
                 ' A section still open when the file ends is closed with the last values held, so
                 ' a window reaching the end of the data is not lost.
                 If IsInAbschnitt Then
-                    pInAbschnitt += (pAnf - pEnd)
-                    qInAbschnitt += (qAnf - qEnd)
+                    pInAbschnitt += (pEnd - pAnf)
+                    qInAbschnitt += (qEnd - qAnf)
                 End If
                 InterpretData.tarif(1).CumWirk = pInAbschnitt
                 InterpretData.tarif(1).CumBlind = qInAbschnitt
@@ -642,8 +642,8 @@ Ende2:
                         End With
                         'Anfangs- u. Endwert ermitteln
                         If Not InAbschnitt Then
-                            pEnd = MessPunkt.P_Arb
-                            qEnd = MessPunkt.Q_Arb
+                            pAnf = MessPunkt.P_Arb
+                            qAnf = MessPunkt.Q_Arb
                             InAbschnitt = True
                         End If
                         ' Anfang und Ende in selben Intervall
@@ -653,14 +653,14 @@ Ende2:
                         ' Every record at TimeFrom restarts the start value. Every record at
                         ' TimeTo adds counter minus start and clears it.
                         If IstErster Then
-                            pEnd = MessPunkt.P_Arb
-                            qEnd = MessPunkt.Q_Arb
+                            pAnf = MessPunkt.P_Arb
+                            qAnf = MessPunkt.Q_Arb
                         Else
                             If IstLetzter Then
-                                pInAbschnitt += (MessPunkt.P_Arb - pEnd)
-                                qInAbschnitt += (MessPunkt.Q_Arb - qEnd)
-                                pEnd = -1
-                                qEnd = -1
+                                pInAbschnitt += (MessPunkt.P_Arb - pAnf)
+                                qInAbschnitt += (MessPunkt.Q_Arb - qAnf)
+                                pAnf = -1
+                                qAnf = -1
                             End If
                         End If
                     Else
@@ -671,8 +671,8 @@ Ende2:
             ' And binds tighter than Or. Either the last classified record had both flags set or
             ' the last in-range record was inside the window.
             If IstErster And IstLetzter Or WasLastInTarif Then
-                pInAbschnitt += (ps - pEnd)
-                qInAbschnitt += (qs - qEnd)
+                pInAbschnitt += (ps - pAnf)
+                qInAbschnitt += (qs - qAnf)
             End If
             InterpretData.tarif(1).CumWirk = pInAbschnitt
             InterpretData.tarif(1).CumBlind = qInAbschnitt
