@@ -324,12 +324,8 @@ Partial Module ModMain
             'Berechnung der Leistung aus Daten . . . Binär-Datei "Cyclic Power"(neuer Name Cycp.pqf)
             Dim zeitpunkt As TimeSpan
             Dim datum As Date
-            Dim lauf As Integer
-            Dim first As Boolean = True
             Dim IsInAbschnitt As Boolean = False
             Dim MessPunkt As TMessungP
-            Dim pMax As Single
-            Dim ps, qs As Single
             Dim pAnf, pEnd As Single    'Temporäre Variablen für die Berechnung eines Abschnitts
             Dim qAnf, qEnd As Single
             Dim pInAbschnitt As Single = 0    'Variablen zur Summierung der Working Energy- und ReActiveEnergy Verläufe
@@ -488,14 +484,10 @@ Ende2:
             'Berechnung der Leistung aus Daten . . . Binär-Datei "Cyclic Power"(neuer Name Cycp.pqf)
             Dim zeitpunkt As TimeSpan
             Dim datum As Date
-            Dim lauf As Integer
-            Dim first As Boolean = True
             Dim IsInAbschnitt As Boolean = False
             Dim MessPunkt As TMessungP
-            Dim pMax As Single
-            Dim ps, qs As Single
-            Dim pAnf, pEnd As Single    'Temporäre Variablen für die Berechnung eines Abschnitts
-            Dim qAnf, qEnd As Single
+            Dim pAnf As Single    'Temporäre Variablen für die Berechnung eines Abschnitts
+            Dim qAnf As Single
             Dim pInAbschnitt As Single = 0    'Variablen zur Summierung der Working Energy- und ReActiveEnergy Verläufe
             Dim qInAbschnitt As Single = 0    'innerhalb des zu berücksichtigenden Tarifbereichs
 
@@ -606,14 +598,12 @@ Ende2:
             'Berechnung der Leistung aus Daten . . . Binär-Datei "Cyclic Power"(neuer Name Cycp.pqf)
             Dim zeitpunkt As TimeSpan
             Dim datum As Date
-            Dim lauf As Integer
             Dim IstErster, IstLetzter As Boolean
             Dim WasLastInTarif As Boolean = False
             Dim MessPunkt As TMessungP
-            Dim pMax As Single
             Dim ps, qs As Single
-            Dim pAnf, pEnd As Single    'Temporäre Variablen für die Berechnung eines Abschnitts
-            Dim qAnf, qEnd As Single
+            Dim pAnf As Single    'Temporäre Variablen für die Berechnung eines Abschnitts
+            Dim qAnf As Single
             Dim pInAbschnitt As Single = 0    'Variablen zur Summierung der Working Energy- und ReActiveEnergy Verläufe
             Dim qInAbschnitt As Single = 0    'innerhalb des zu berücksichtigenden Tarifbereichs
             Dim InAbschnitt As Boolean = False 'Intervall zwischen Anfang und Ende gestartet?
@@ -756,15 +746,10 @@ Ende2:
             Dim lauf As Integer
             Dim first As Boolean = True
             Dim MessPunkt As TMessungP
-            Dim pMax As Single
-            Dim ps, qs As Single
 
             On Error GoTo Ende
 
             SummenNullSetzen()
-            Dim Mitternacht As System.TimeSpan
-
-            Mitternacht = System.TimeSpan.FromHours(24.0#)
 
             'Files öffnen
             Box100File.OpenFile(Globals.MessungPath & MIN15_FILE)
@@ -965,10 +950,9 @@ Ende2:
         ''' characters of the reader's encoding.
         ''' </summary>
         Private Sub SkipHeader(ByVal reader As BinaryReader)
-            Dim blub As String
-            blub = reader.ReadChars(16)
+            reader.ReadChars(16)
             FileType = R_UINT16_BE(reader)
-            blub = reader.ReadChars(30)
+            reader.ReadChars(30)
         End Sub
 
         Public Function OpenFile(ByVal fn As String) As Boolean
@@ -1026,11 +1010,10 @@ Ende2:
 
         Private Function GetTime() As Date
             Dim dw As UInt32
-            Dim tmpa As Char()
 
             dw = CType(br.ReadInt32, UInt32)
             ' The 4 bytes after the seconds are read and not used.
-            tmpa = br.ReadChars(4)
+            br.ReadChars(4)
             ' dw is a count of seconds, so it is scaled by 10,000,000 ticks per second. Example:
             ' 3600 gives one hour after TICKDIFF. This value is read little-endian by
             ' BinaryReader, unlike the big-endian ids.
@@ -1039,12 +1022,7 @@ Ende2:
         Public Function GetRecordStructPX2(ByRef MessPunkt As TMessungP)
             ' Used Variables
             Dim id As UInt16    ' Struktur ID
-            Dim dw As UInt32
             Dim l As UInt16
-            Dim lint As Integer
-            Dim tmpa As String
-            Dim tmpb As Char()
-            Dim ts As Single
 
             If EOF Then
                 Return False
@@ -1062,16 +1040,16 @@ L5:
                     ' stays 212.
                     Case ID_STRUCTP_15min
                         MessPunkt.ZeitPunkt = GetTime()
-                        tmpb = br.ReadChars(12)
+                        br.ReadChars(12)
                         MessPunkt.PMax = br.ReadSingle
-                        tmpb = br.ReadChars(136)
+                        br.ReadChars(136)
                         MessPunkt.P_Arb = br.ReadSingle()
-                        tmpb = br.ReadChars(44)
+                        br.ReadChars(44)
                         MessPunkt.Q_Arb = br.ReadSingle()
 
                         Return True
                     Case Else
-                        tmpb = br.ReadChars(l)
+                        br.ReadChars(l)
                 End Select
             Catch ex As EndOfStreamException
                 EOF = True
@@ -1085,12 +1063,7 @@ L5:
         Public Function GetRecordStructPX2_alt(ByRef MessPunkt As TMessungP)
             ' Used Variables
             Dim id As UInt16    ' Struktur ID
-            Dim dw As UInt32
             Dim l As UInt16
-            Dim lint As Integer
-            Dim tmpa As String
-            Dim tmpb As Char()
-            Dim ts As Single
 
             If EOF Then
                 Return False
@@ -1106,15 +1079,15 @@ L5:
                     ' reader only for ZeitPunkt, which is at body offset 0 in both layouts.
                     Case ID_STRUCTP_15min
                         MessPunkt.ZeitPunkt = GetTime()
-                        tmpb = br.ReadChars(12)
+                        br.ReadChars(12)
                         MessPunkt.P_Arb = br.ReadSingle()
-                        tmpb = br.ReadChars(28)
+                        br.ReadChars(28)
                         MessPunkt.Q_Arb = br.ReadSingle()
-                        tmpb = br.ReadChars(156)
+                        br.ReadChars(156)
 
                         Return True
                     Case Else
-                        tmpb = br.ReadChars(l)
+                        br.ReadChars(l)
                 End Select
             Catch ex As EndOfStreamException
                 EOF = True
@@ -1160,11 +1133,10 @@ L5:
 
     Private Function R_TIME_BE(ByVal reader As BinaryReader) As Date
         Dim ts As UInt32
-        Dim ti As Char()
         Dim ergebnis As Date
 
         ts = CType(reader.ReadInt32, UInt32)
-        ti = reader.ReadChars(4)
+        reader.ReadChars(4)
         ergebnis = New Date(CType(ts, Long) * 10000000 + TICKDIFF)
         MsgBox(ergebnis)
         ergebnis = New Date(CType(ts, Long) * 10000000 + TICKDIFF)
