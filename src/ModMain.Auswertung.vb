@@ -137,7 +137,7 @@ Partial Module ModMain
             Next
         Else
             For lauf = 1 To 1
-                InterpretData.tarif(lauf).UseDay = CType(MakeBoolFeld(CStr(dt.Rows(lauf - 1)(2))), Boolean())
+                InterpretData.tarif(lauf).UseDay = MakeBoolFeld(CStr(dt.Rows(lauf - 1)(2)))
                 ' The times were stored with TimeSpan.ToString, which TimeSpan.Parse reads back.
                 ' The dates were stored with Date.ToString and depend on the current culture.
                 InterpretData.tarif(lauf).TimeFrom = TimeSpan.Parse(CType(dt.Rows(lauf - 1)(3), String))
@@ -424,7 +424,7 @@ Partial Module ModMain
                 ' A target of 0 would need tan(pi/2), so a fixed large value is used instead of
                 ' the formula.
                 If .CosZiel = 0 Then
-                    .QErf = CDbl(99999999)
+                    .QErf = 99999999
                 Else
                     ' QErf = MaxPCum * (tan Phi1 - tan(acos CosZiel)). Example: MaxPCum 200, Q/P
                     ' 0.75 (cos 0.8), CosZiel 0.95 gives tan(acos 0.95) = 0.3287 and QErf = 200 *
@@ -469,7 +469,7 @@ Ende2:
                 ' index RingPred gives. This applies when the window is whole-day or crosses
                 ' midnight.
                 If zp.Equals(NullUhr) Then
-                    If tarif(tmz).UseDay(RingPred(CInt(Weekday(datum) - 1), 7)) Then
+                    If tarif(tmz).UseDay(RingPred(Weekday(datum) - 1, 7)) Then
                         If tarif(tmz).TimeFrom = tarif(tmz).TimeTo Then
                             Return True
                         ElseIf tarif(tmz).TimeFrom > tarif(tmz).TimeTo Then
@@ -550,7 +550,7 @@ Ende2:
                     .CosCalc = Math.Cos(.Phi1)
                 End If
                 If .CosZiel = 0 Then
-                    .QErf = CDbl(99999999)
+                    .QErf = 99999999
                 Else
                     .QErf = .MaxPCum * (Math.Tan(.Phi1) - Math.Tan(Math.Acos(.CosZiel)))
                 End If
@@ -583,7 +583,7 @@ Ende2:
                 End If
             Else
                 If zp.Equals(NullUhr) Then
-                    If tarif(tmz).UseDay(RingPred(CInt(Weekday(datum) - 1), 7)) Then
+                    If tarif(tmz).UseDay(RingPred(Weekday(datum) - 1, 7)) Then
                         If tarif(tmz).TimeFrom = tarif(tmz).TimeTo Then
                             Return True
                         ElseIf tarif(tmz).TimeFrom > tarif(tmz).TimeTo Then
@@ -679,7 +679,7 @@ Ende2:
                     .CosCalc = Math.Cos(.Phi1)
                 End If
                 If .CosZiel = 0 Then
-                    .QErf = CDbl(99999999)
+                    .QErf = 99999999
                 Else
                     .QErf = .MaxPCum * (Math.Tan(.Phi1) - Math.Tan(Math.Acos(.CosZiel)))
                 End If
@@ -718,7 +718,7 @@ Ende2:
                 End If
             Else
                 If zp.Equals(NullUhr) Then
-                    If tarif(tmz).UseDay(RingPred(CInt(Weekday(datum) - 1), 7)) Then
+                    If tarif(tmz).UseDay(RingPred(Weekday(datum) - 1, 7)) Then
                         If tarif(tmz).TimeFrom = tarif(tmz).TimeTo Then
                             rueckgabe = True
                         ElseIf tarif(tmz).TimeFrom > tarif(tmz).TimeTo Then
@@ -806,7 +806,7 @@ Ende2:
                             .CosCalc = Math.Cos(.Phi1)
                     End If
                     If .CosZiel = 0 Then
-                        .QErf = CDbl(99999999)
+                        .QErf = 99999999
                     Else
                         .QErf = .MaxPCum * (Math.Tan(.Phi1) - Math.Tan(Math.Acos(.CosZiel)))
                     End If
@@ -910,7 +910,7 @@ Ende2:
             For drcount = 1 To 1
                 rec1 = CType(3 + (drcount - 1) * 12, Short)
                 ' MakeBoolFeld reads the first seven characters. A shorter line throws.
-                tarif(drcount).UseDay = CType(MakeBoolFeld(CStr(theFields(rec1))), Boolean())
+                tarif(drcount).UseDay = MakeBoolFeld(theFields(rec1))
                 tarif(drcount).TimeFrom = TimeSpan.Parse(theFields(rec1 + 1))
                 tarif(drcount).TimeTo = TimeSpan.Parse(theFields(rec1 + 2))
                 tarif(drcount).DateFrom = CType(theFields(rec1 + 3), Date)
@@ -918,13 +918,13 @@ Ende2:
                 ' Val reads only '.' as the decimal separator, which matches the InvariantCulture
                 ' used in Write2File. The dates and times are written and parsed with the current
                 ' culture, so they round-trip only under the same culture.
-                tarif(drcount).CumWirk = CType(Val(theFields(rec1 + 5)), Double)
-                tarif(drcount).CumBlind = CType(Val(theFields(rec1 + 6)), Double)
-                tarif(drcount).MaxPCum = CType(Val(theFields(rec1 + 7)), Double)
-                tarif(drcount).QErf = CType(Val(theFields(rec1 + 8)), Double)
-                tarif(drcount).CosZiel = CType(Val(theFields(rec1 + 9)), Double)
-                tarif(drcount).CosCalc = CType(Val(theFields(rec1 + 10)), Double)
-                tarif(drcount).Phi1 = CType(Val(theFields(rec1 + 11)), Double)
+                tarif(drcount).CumWirk = Val(theFields(rec1 + 5))
+                tarif(drcount).CumBlind = Val(theFields(rec1 + 6))
+                tarif(drcount).MaxPCum = Val(theFields(rec1 + 7))
+                tarif(drcount).QErf = Val(theFields(rec1 + 8))
+                tarif(drcount).CosZiel = Val(theFields(rec1 + 9))
+                tarif(drcount).CosCalc = Val(theFields(rec1 + 10))
+                tarif(drcount).Phi1 = Val(theFields(rec1 + 11))
             Next
             Return True
         End Function
@@ -1017,7 +1017,7 @@ Ende2:
             ' dw is a count of seconds, so it is scaled by 10,000,000 ticks per second. Example:
             ' 3600 gives one hour after TICKDIFF. This value is read little-endian by
             ' BinaryReader, unlike the big-endian ids.
-            Return New Date(CType(dw, Long) * 10000000 + TICKDIFF)
+            Return New Date(CType(dw, Long) * TimeSpan.TicksPerSecond + TICKDIFF)
         End Function
         Public Function GetRecordStructPX2(ByRef MessPunkt As TMessungP)
             ' Used Variables
@@ -1137,9 +1137,8 @@ L5:
 
         ts = CType(reader.ReadInt32, UInt32)
         reader.ReadChars(4)
-        ergebnis = New Date(CType(ts, Long) * 10000000 + TICKDIFF)
+        ergebnis = New Date(CType(ts, Long) * TimeSpan.TicksPerSecond + TICKDIFF)
         MsgBox(ergebnis)
-        ergebnis = New Date(CType(ts, Long) * 10000000 + TICKDIFF)
         Return ergebnis
     End Function
 #End Region
