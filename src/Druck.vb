@@ -8,12 +8,12 @@ Public Class Druck
         Dim Anz As Byte
         Dim I As Integer
 
-        Dim Var1() As String = Split(Globals.Comments, vbCrLf)
+        Dim Kommentare() As String = Split(Globals.Comments, vbCrLf)
         Dim KDat() As String = Split(Globals.KundenDaten, vbCrLf)
 
         ' At most four comment lines are used, so only edtInfo0 to edtInfo3 in panInfo0 are
         ' filled.
-        Anz = IIf(Var1.Length > 4, 4, Var1.Length)
+        Anz = IIf(Kommentare.Length > 4, 4, Kommentare.Length)
 
         Dim pcp As StreamReader
         Dim ok As Boolean = False
@@ -43,11 +43,11 @@ Public Class Druck
             pcp.Close()
         End If
         For I = 0 To Anz - 1
-            If Var1(I) <> "" Then
+            If Kommentare(I) <> "" Then
                 If I < 4 Then
-                    panInfo0.Controls("edtInfo" & I).Text = Var1(I)
+                    panInfo0.Controls("edtInfo" & I).Text = Kommentare(I)
                 Else
-                    panInfo1.Controls("edtInfo" & I).Text = Var1(I)
+                    panInfo1.Controls("edtInfo" & I).Text = Kommentare(I)
                 End If
             End If
         Next
@@ -128,11 +128,8 @@ Public Class Druck
         ' memoryImage.
         Application.DoEvents()
         CaptureScreen_alt()
-        Dim DRes As DialogResult = DialogResult.OK
-        If DRes = DialogResult.OK Then
-            DruckImage = memoryImage
-        End If
-        DoDialog = (DRes = DialogResult.OK)
+        DruckImage = memoryImage
+        DoDialog = True
         Close()
 
     End Function
