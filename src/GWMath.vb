@@ -43,7 +43,7 @@ Module GWMath
     Function ToInt(ByVal rein As Object, Optional ByVal Init As Integer = 0) As Integer
         Try
             ' Strings round to the nearest even value, so "2.5" gives 2. Failures give Init.
-            Toint = CType(rein, Integer)
+            ToInt = CType(rein, Integer)
         Catch
             ToInt = Init
         End Try

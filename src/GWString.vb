@@ -177,7 +177,7 @@ L0:
     End Function
 
     Public Sub ReplaceFirst(ByRef ziel As String, ByVal muster As String, ByVal einf As String)
-        Dim Pos As Object
+        Dim Pos As Integer
 
         If muster = "" Then Exit Sub
         If ziel = "" Then Exit Sub
@@ -194,14 +194,11 @@ L0:
     End Sub
 
     Public Function InsPos(ByVal quelle As String, ByVal pos As Integer, ByVal einf As String) As String
-        Dim mod_renamed As String
-
         ' pos equal to the length appends einf at the end.
         If quelle.Length < pos Or pos < 0 Then
             InsPos = quelle
         Else
-            mod_renamed = quelle.Substring(0, pos) + einf + quelle.Substring(pos)
-            InsPos = mod_renamed
+            InsPos = quelle.Substring(0, pos) + einf + quelle.Substring(pos)
         End If
     End Function
 
@@ -210,10 +207,7 @@ L0:
     End Function
 
     Public Function CompareLCase(ByVal s1 As String, ByVal s2 As String) As Boolean
-        Dim v As Boolean
-
-        v = Trim(s1.ToLower()) = Trim(s2.ToLower())
-        CompareLCase = v
+        CompareLCase = Trim(s1.ToLower()) = Trim(s2.ToLower())
     End Function
 
     Public Function CStrNull(ByVal inp As Object) As String
