@@ -585,12 +585,12 @@ Module modGWToolsDiv
     End Function
     Private Function OpenSaveDlgIntern(ByVal OpenDlg As Boolean, ByRef fn As String, ByVal AllowNew As Boolean, ByVal Title As String, ByVal Filter As String, ByVal RegProject As String, ByVal RegKey As String, ByVal RegSubKey As String) As Boolean
 
-        Dim x As System.Windows.Forms.FileDialog
+        Dim dlg As System.Windows.Forms.FileDialog
         Dim evtlPath As String
 
-        x = If(OpenDlg, New System.Windows.Forms.OpenFileDialog(), CType(New System.Windows.Forms.SaveFileDialog(), System.Windows.Forms.FileDialog))
+        dlg = If(OpenDlg, New System.Windows.Forms.OpenFileDialog(), CType(New System.Windows.Forms.SaveFileDialog(), System.Windows.Forms.FileDialog))
 
-        With CType(x, System.Windows.Forms.OpenFileDialog)
+        With CType(dlg, System.Windows.Forms.OpenFileDialog)
 
             .Multiselect = False
             ' OpenNewDlg sets AllowNew, so a name of a file that does not exist yet is accepted.
@@ -611,21 +611,21 @@ Module modGWToolsDiv
             End If
 
         End With
-        Dim result As System.Windows.Forms.DialogResult = x.ShowDialog()
+        Dim result As System.Windows.Forms.DialogResult = dlg.ShowDialog()
         If result = Windows.Forms.DialogResult.OK Then
-            fn = x.FileName
+            fn = dlg.FileName
             OpenSaveDlgIntern = True
 
             ' The folder is stored only when RegProject is non-empty.
             If Not (RegProject = "") Then
-                evtlPath = GWString.GWStr.DirExtractPath(x.FileName)
+                evtlPath = GWString.GWStr.DirExtractPath(dlg.FileName)
                 Reg.WriteCU("", RegSubKey, evtlPath)
             End If
 
         Else
             OpenSaveDlgIntern = False
         End If
-        x.Dispose()
+        dlg.Dispose()
     End Function
 
     ''' <summary>
