@@ -893,7 +893,6 @@ Ende2:
             Return True
         End Function
         Public Function ReadFile(ByVal fn As String) As Boolean
-            Dim cult As CultureInfo = CultureInfo.InvariantCulture
             Dim theFields() As String
             Dim drcount As Byte
             Dim rec1 As Short

@@ -369,10 +369,7 @@ L0:
         Dim xDopu As Single = x + 85 * 4
         Dim fnt As New Drawing.Font("Courier New", 10, FontStyle.Bold)
         Dim fntSymbol As New Drawing.Font("Symbol", 10)
-        Dim tmp As Integer
         Dim I As Integer
-
-        tmp = e.PageSettings.PaperSize.Width
 
         GWPrinter.SetGr(e)
 
